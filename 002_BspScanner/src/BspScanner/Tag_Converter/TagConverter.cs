@@ -134,6 +134,7 @@ namespace BspScanner.Tag_Converter
             this.btnRFList.TabIndex = 6;
             this.btnRFList.Text = "Remove From List";
             this.btnRFList.UseVisualStyleBackColor = true;
+            this.btnRFList.Click += new System.EventHandler(this.btnRFList_Click);
             // 
             // btnSaveMeta
             // 
@@ -171,6 +172,15 @@ namespace BspScanner.Tag_Converter
             this.ResumeLayout(false);
             this.PerformLayout();
 
+        }
+
+        /// <summary>
+        /// Drops the selected entry, so Save Meta leaves that pointer as it is.
+        /// </summary>
+        private void btnRFList_Click(object sender, EventArgs e)
+        {
+            if (listBox1.SelectedIndex != -1)
+                listBox1.Items.RemoveAt(listBox1.SelectedIndex);
         }
 
         private void btnSaveMeta_Click(object sender, EventArgs e)
