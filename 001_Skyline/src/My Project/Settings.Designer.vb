@@ -2,8 +2,8 @@ Namespace My
 
     ''' <summary>
     ''' The settings kept in Settings.settings: the nine hotkeys as virtual-key codes, with the
-    ''' designer's button texts as defaults, and the background image choice. All are user scoped,
-    ''' and SaveMySettingsOnExit saves them when the application shuts down.
+    ''' designer's button texts as defaults, user scoped and saved by SaveMySettingsOnExit when the
+    ''' application shuts down, and the background image choice, application scoped and read only.
     ''' </summary>
     Partial Friend NotInheritable Class MySettings
         Inherits Global.System.Configuration.ApplicationSettingsBase
@@ -122,14 +122,11 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("1")> _
-        Public Property blooper() As String
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("1")> _
+        Public ReadOnly Property blooper() As String
             Get
                 Return CType(Me("blooper"), String)
             End Get
-            Set(ByVal value As String)
-                Me("blooper") = value
-            End Set
         End Property
     End Class
 
