@@ -902,6 +902,7 @@ Public Class Form1
         fov_3p_out.Text = fov_3p_out_key.ToString
         FOV_1p_on_off.Text = on_off_fov_1p.ToString
         FOV_3p_on_off.Text = on_off_fov_3p.ToString
+        Height_Down.Text = height_3p_down.ToString
 
 
         If My.Settings.blooper = "1" Then

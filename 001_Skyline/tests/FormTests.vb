@@ -8,10 +8,17 @@ Public Class FormTests
     <Fact>
     Public Sub StartShowsBaseAddressAndSavedHotkeys()
         Assert.Equal(GameBase, Main.TextBox2.Text)
-        Assert.Equal({"NumPad5", "NumPad8", "NumPad7", "NumPad1", "NumPad9", "NumPad3", "NumPad4", "NumPad6"},
-                     {Main.Button2.Text, Main.Height_up.Text, Main.fov_1p_in.Text, Main.fov_1p_out.Text,
+        Assert.Equal({"NumPad5", "NumPad8", "NumPad2", "NumPad7", "NumPad1", "NumPad9", "NumPad3", "NumPad4", "NumPad6"},
+                     {Main.Button2.Text, Main.Height_up.Text, Main.Height_Down.Text, Main.fov_1p_in.Text, Main.fov_1p_out.Text,
                       Main.fov_3p_in.Text, Main.fov_3p_out.Text, Main.FOV_1p_on_off.Text, Main.FOV_3p_on_off.Text})
         Assert.NotNull(Main.BackgroundImage)
+    End Sub
+
+    <Fact>
+    Public Sub SavedSettingsKeepTheBackgroundChoice()
+        Skyline.My.Settings.Save()
+        Skyline.My.Settings.Reload()
+        Assert.Equal("1", Skyline.My.Settings.blooper)
     End Sub
 
     <Fact>
