@@ -23,12 +23,9 @@ Public Class FormTests
 
     <Fact>
     Public Sub SlidersSetRadiansAndDegrees()
-        Main.HScrollBar2.Value = 150
-        Raise(Main.HScrollBar2, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, 150))
-        Main.HScrollBar1.Value = 100
-        Raise(Main.HScrollBar1, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, 100))
-        Main.HScrollBar3.Value = 4
-        Raise(Main.HScrollBar3, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, 4))
+        Slide(Main.HScrollBar2, 150)
+        Slide(Main.HScrollBar1, 100)
+        Slide(Main.HScrollBar3, 4)
         Assert.Equal({"1.5", "86", "1", "57", "4"}, {Main.Radian_1p.Text, Main.Degrees_1p.Text, Main.Label7.Text, Main.Label6.Text, Main.Label15.Text})
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>The game jobs, read back from what the stand-in game prints of its memory.</summary>
@@ -22,8 +21,7 @@ Public Class GameTests
     <Fact>
     Public Sub FirstPersonFovWritesThroughMapNameAndPointerAndOffRestoresDefault()
         Press("KP_4")
-        Main.HScrollBar2.Value = 150
-        Raise(Main.HScrollBar2, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, 150))
+        Slide(Main.HScrollBar2, 150)
         Tick(Main.Fov_1p_check)
         Assert.Equal("Lock", Main.Box_Map_Name.Text)
         Assert.True(GameWrote("fov_1p 1.5"))
@@ -36,8 +34,7 @@ Public Class GameTests
     <Fact>
     Public Sub ThirdPersonFovWritesTheFixedAddressAndOffRestoresDefault()
         Press("KP_6")
-        Main.HScrollBar1.Value = 150
-        Raise(Main.HScrollBar1, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, 150))
+        Slide(Main.HScrollBar1, 150)
         Tick(Main.Fov_3p_check)
         Assert.True(GameWrote("fov_3p 1.5"))
         Tick(Main.Fov_3p_check)

@@ -56,6 +56,12 @@ Public MustInherit Class SkylineTest
         target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {args.GetType()}, Nothing).Invoke(target, New Object() {args})
     End Sub
 
+    ''' <summary>Moves a scroll bar to value and raises its Scroll event, as dragging its thumb does.</summary>
+    Protected Shared Sub Slide(ByVal bar As ScrollBar, ByVal value As Integer)
+        bar.Value = value
+        Raise(bar, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, value))
+    End Sub
+
     Protected Shared Sub Tick(ByVal timer As Timer)
         Raise(timer, "OnTick", EventArgs.Empty)
     End Sub
