@@ -14,7 +14,6 @@ Public MustInherit Class SkylineTest
 
     Private ReadOnly game As Process
     Private ReadOnly lines As New List(Of String)
-    Private nextLine As Integer
     Protected ReadOnly Main As Skyline.Form1
     Protected ReadOnly GameBase As String
 
@@ -30,18 +29,22 @@ Public MustInherit Class SkylineTest
         game.BeginOutputReadLine()
         Assert.True(GameWrote("fov_1p"), "the stand-in game did not start")
         GameBase = lines(0).Split(","c)(1).Replace("base", "").Trim()
+        SyncLock lines : lines.Clear() : End SyncLock
         Main = Skyline.My.Forms.Form1
         Main.Show()
     End Sub
 
-    ''' <summary>Waits for the next line the stand-in game prints that starts with text.</summary>
+    ''' <summary>
+    ''' Waits for a line the stand-in game prints that starts with text, and takes it. Values that
+    ''' change between two of the game's checks are printed in the game's order, not the writes'.
+    ''' </summary>
     Protected Function GameWrote(ByVal text As String) As Boolean
         Dim until As DateTime = DateTime.Now.AddSeconds(3)
         Do
             SyncLock lines
-                For i As Integer = nextLine To lines.Count - 1
+                For i As Integer = 0 To lines.Count - 1
                     If lines(i).StartsWith(text) Then
-                        nextLine = i + 1
+                        lines.RemoveAt(i)
                         Return True
                     End If
                 Next
