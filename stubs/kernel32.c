@@ -49,3 +49,10 @@ int VirtualProtectEx(int hProcess, int lpAddress, int dwSize, int flNewProtect, 
     if (lpflOldProtect) *lpflOldProtect = flNewProtect;
     return 1;
 }
+
+/* A handle is only the process id, so there is nothing to release. */
+int CloseHandle(int hObject)
+{
+    (void)hObject;
+    return 1;
+}

@@ -129,6 +129,7 @@ Public Class Form1
             ' Copies exactly 4 bytes from the packed integer into the game. Any failure here, or
             ' anywhere in the Try, is swallowed, which leaves the game unchanged without notice.
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
 
         Catch ex As Exception
@@ -167,6 +168,7 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
         Catch ex As Exception
 
@@ -197,6 +199,7 @@ Public Class Form1
             ' The read goes into a Long. GetBytes(Long) returns 8 little-endian bytes, and
             ' ToSingle decodes only the first 4, which are exactly the 4 that were read.
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToSingle(bytehp, 0)
 
@@ -258,6 +261,7 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
 
         Catch ex As Exception
@@ -295,6 +299,7 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
 
         Catch ex As Exception
@@ -335,6 +340,7 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
 
         Catch ex As Exception
@@ -368,6 +374,7 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
 
         Catch ex As Exception
@@ -401,6 +408,7 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
 
         Catch ex As Exception
@@ -509,6 +517,7 @@ Public Class Form1
             Ereket(0) = TextBox2.Text + map_identity
 
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToInt32(bytehp, 0)
@@ -551,6 +560,7 @@ Public Class Form1
 
             Ereket(0) = 4883644 + TextBox2.Text
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToSingle(bytehp, 0)
 
@@ -586,6 +596,7 @@ Public Class Form1
             ' Only 2 bytes are copied, so the upper bytes of the buffer stay at their initial
             ' zero, and ToInt32 yields a value from 0 to 65535.
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 2, 0)
+            Call CloseHandle(handle)
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToInt32(bytehp, 0)
 
@@ -621,6 +632,7 @@ Public Class Form1
             Ereket(0) = CInt(mycrapper_here_1p_pointer.Text)
 
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToSingle(bytehp, 0)
@@ -658,6 +670,7 @@ Public Class Form1
             Ereket(0) = 4274048 + TextBox2.Text
 
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
+            Call CloseHandle(handle)
 
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToSingle(bytehp, 0)
@@ -707,6 +720,7 @@ Public Class Form1
             Ereket(0) += 2
 
         Next x
+        Call CloseHandle(handle)
     End Sub
 
     ''' <summary>
