@@ -69,8 +69,7 @@ Public Class Form1
     ''' </summary>
     Private Const PROCESS_ALL_ACCESS As Int32 = 2035711
     ''' <summary>
-    ''' Offset chosen from the map-name prefix in Get_FoV_pointer_1p. If no prefix matches, it keeps
-    ''' its previous value, which is 0 before any match.
+    ''' Offset chosen from the map-name prefix in Get_FoV_pointer_1p, or 0 when no prefix matches.
     ''' </summary>
     Dim map_identity As Integer
 
@@ -441,6 +440,7 @@ Public Class Form1
 
 
             ' i must match first letter with the proper first 4 ltrs
+            map_identity = 0
             If Box_Map_Name.Text = "Zanz" Then
                 map_identity = 10752824
             End If
@@ -509,6 +509,13 @@ Public Class Form1
             End If
             If Box_Map_Name.Text = "Dist" Then
                 map_identity = 10753168
+            End If
+            ' On a map not listed (a menu, say) the pointer goes back to unresolved, so the readers
+            ' and writers do nothing rather than use another map's slot.
+            If map_identity = 0 Then
+                mycrapper_here_1p_pointer.Text = "crapper"
+                Call CloseHandle(handle)
+                Exit Sub
             End If
 
 
@@ -689,7 +696,9 @@ Public Class Form1
     ''' </summary>
     Sub Read_Map_Name()
         Dim procs As Process() = Process.GetProcessesByName("Halo2")
-        If procs.Length = 0 Then
+        ' With TextBox2 still empty (the game started after this tool) there is no address to read
+        ' yet; the tick handler's empty-base recovery then fills it in.
+        If procs.Length = 0 OrElse Me.TextBox2.Text = "" Then
             Exit Sub
         End If
         Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
@@ -702,7 +711,6 @@ Public Class Form1
         Dim longReka(1) As Long
         Dim bytehp() As Byte = Nothing
 
-        ' With TextBox2 empty, this CInt throws before any read.
         Ereket(0) = CInt(Me.TextBox2.Text + 9925484)
 
         ' The box is cleared first because Paste inserts at the caret, so each pass appends one
@@ -1168,9 +1176,10 @@ Public Class Form1
 
         Get_FoV_pointer_1p()
         Get_FoV_1p()
-        ' A value above 2 read from the game stops the timer, so nothing further is written to
-        ' that address until the hotkey turns it on again.
-        If get_fov_1p_label.Text > 2 Then
+        ' A value above 2 or below 0 read from the game stops the timer, so nothing further is
+        ' written to that address until the hotkey turns it on again. The designer text means
+        ' nothing has been read yet.
+        If get_fov_1p_label.Text <> "1p fov" AndAlso (get_fov_1p_label.Text > 2 OrElse get_fov_1p_label.Text < 0) Then
             If get_fov_1p_label.Text < 0 Then
                 Fov_1p_check.Enabled = 0
             End If
@@ -1194,7 +1203,7 @@ Public Class Form1
     ''' </summary>
     Private Sub Fov_3p_check_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Fov_3p_check.Tick
         Get_FoV_3p()
-        If fov_3p_value.Text > 2 Then
+        If fov_3p_value.Text <> "3p_stuff_fov" AndAlso (fov_3p_value.Text > 2 OrElse fov_3p_value.Text < 0) Then
             If fov_3p_value.Text < 0 Then
                 Fov_3p_check.Enabled = False
             End If

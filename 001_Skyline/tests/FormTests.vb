@@ -103,4 +103,25 @@ Public Class NoGameTests
         Assert.Equal("", form.TextBox2.Text)
         Assert.False(form.Third_check.Enabled Or form.Fov_1p_check.Enabled Or form.Fov_3p_check.Enabled)
     End Sub
+
+    <Fact>
+    Public Sub FovWorkersSayNotRunningUntilTheGameStartsThenFindIt()
+        WithDialogs(Sub() Main.Show(), Sub(d) d.Close())
+        Main.Fov_1p_check.Interval = 60000 ' ticked here by hand
+        Main.Fov_3p_check.Interval = 60000
+        Press("KP_4")
+        Press("KP_6")
+        For Each worker As Timer In {Main.Fov_1p_check, Main.Fov_3p_check}
+            Dim seen = WithDialogs(Sub() Tick(worker), Sub(d) d.Close())
+            Assert.Equal("Error!", seen(0).Text)
+            Assert.False(worker.Enabled)
+        Next
+        StartGame()
+        Press("KP_4")
+        Tick(Main.Fov_1p_check)
+        Assert.Equal(GameBase, Main.TextBox2.Text)
+        Slide(Main.HScrollBar2, 150)
+        Tick(Main.Fov_1p_check)
+        Assert.True(GameWrote("fov_1p 1.5"))
+    End Sub
 End Class

@@ -29,6 +29,12 @@ Public Class GameTests
         Press("KP_4")
         Assert.False(Main.Fov_1p_check.Enabled)
         Assert.True(GameWrote("fov_1p 1.22173"))
+        ' On a map Skyline does not list, nothing is written through the last map's slot.
+        SetMapName("Menu")
+        Press("KP_4")
+        Slide(Main.HScrollBar2, 160)
+        Tick(Main.Fov_1p_check)
+        Assert.False(GameWrote("fov_1p"))
     End Sub
 
     <Fact>

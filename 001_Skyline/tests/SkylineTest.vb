@@ -12,13 +12,19 @@ Imports Xunit
 Public MustInherit Class SkylineTest
     Implements IDisposable
 
-    Private ReadOnly game As Process
+    Private game As Process
     Private ReadOnly lines As New List(Of String)
-    Protected ReadOnly Main As Skyline.Form1
-    Protected ReadOnly GameBase As String
+    Protected ReadOnly Main As Skyline.Form1 = Skyline.My.Forms.Form1
+    Protected GameBase As String
 
     Protected Sub New(Optional ByVal withGame As Boolean = True)
         If Not withGame Then Return
+        StartGame()
+        Main.Show()
+    End Sub
+
+    ''' <summary>Starts the stand-in game and takes its base address from the line it prints first.</summary>
+    Protected Sub StartGame()
         Dim stub As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "halo2")
         game = New Process()
         game.StartInfo = New ProcessStartInfo(Path.GetFullPath(stub)) With {.UseShellExecute = False, .RedirectStandardOutput = True}
@@ -30,8 +36,15 @@ Public MustInherit Class SkylineTest
         Assert.True(GameWrote("fov_1p"), "the stand-in game did not start")
         GameBase = lines(0).Split(","c)(1).Replace("base", "").Trim()
         SyncLock lines : lines.Clear() : End SyncLock
-        Main = Skyline.My.Forms.Form1
-        Main.Show()
+    End Sub
+
+    ''' <summary>Writes name over the start of the game's map name, as moving to another map does.</summary>
+    Protected Sub SetMapName(ByVal name As String)
+        Dim bytes As Byte() = System.Text.Encoding.Unicode.GetBytes(name)
+        Dim handle As Integer = Skyline.Form1.OpenProcess(0, 0, game.Id)
+        For i As Integer = 0 To bytes.Length - 4 Step 4
+            Skyline.Form1.WriteProcessMemory(handle, CInt(GameBase) + 9925484 + i, BitConverter.ToInt32(bytes, i), 4, 0)
+        Next
     End Sub
 
     ''' <summary>
