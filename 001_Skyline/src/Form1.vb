@@ -53,6 +53,12 @@ Public Class Form1
     ''' </summary>
     Dim hey As Byte
 
+    ''' <summary>
+    ''' Whether each toggle hotkey was down on the previous Timer1 tick, so that a held toggle
+    ''' flips only once.
+    ''' </summary>
+    Dim held_3p, held_fov_1p, held_fov_3p As Boolean
+
     Private Const PAGE_NOACCESS As Long = 1
     Private Const PAGE_READONLY As Long = 2
     Private Const PAGE_READWRITE As Long = 4
@@ -732,16 +738,17 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Timer1 is enabled from the designer with the default 100 ms interval. A held key is seen as
-    ''' pressed on every tick, so holding a toggle flips it repeatedly, and holding a step key
-    ''' repeats about ten times a second.
+    ''' Timer1 is enabled from the designer with the default 100 ms interval. A held step key is
+    ''' seen as pressed on every tick and repeats about ten times a second; a toggle flips once per
+    ''' press, however long it is held.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' i dont know proper timers for good spd of writing, so i learnign and trying stuffs
 
         ' Hotkeys n shit
 
-        If (GetKeyState((CInt(on_off_3p)))) <> 0 AndAlso (GetKeyState((CInt(on_off_3p)))) <> 1 Then
+        Dim down_3p As Boolean = (GetKeyState((CInt(on_off_3p)))) <> 0 AndAlso (GetKeyState((CInt(on_off_3p)))) <> 1
+        If down_3p AndAlso Not held_3p Then
             ' Enabling Third_check starts the continuous view and height writes. When disabling,
             ' the first-person value is written before the timer stops, so the game is not left in
             ' third person.
@@ -753,6 +760,7 @@ Public Class Form1
 
             End If
         End If
+        held_3p = down_3p
 
         If (GetKeyState((CInt(height_3p_up)))) <> 0 AndAlso (GetKeyState((CInt(height_3p_up)))) <> 1 Then
             ' Capped at 5 because with HScrollBar3.Maximum = 14 and the default LargeChange of 10,
@@ -834,7 +842,8 @@ Public Class Form1
 
         ' When switching off, the 70° default is restored only if a value has actually been read
         ' (the label no longer shows its designer text) and that value is not already 1.22.
-        If (GetKeyState((CInt(on_off_fov_1p)))) <> 0 AndAlso (GetKeyState((CInt(on_off_fov_1p)))) <> 1 Then
+        Dim down_fov_1p As Boolean = (GetKeyState((CInt(on_off_fov_1p)))) <> 0 AndAlso (GetKeyState((CInt(on_off_fov_1p)))) <> 1
+        If down_fov_1p AndAlso Not held_fov_1p Then
             If Fov_1p_check.Enabled = False Then
                 Fov_1p_check.Enabled = True
             Else
@@ -845,10 +854,12 @@ Public Class Form1
 
             End If
         End If
+        held_fov_1p = down_fov_1p
 
         ' Same toggle as the first-person one, but checked against fov_3p_value and restored
         ' through Set_fov_3p_default.
-        If (GetKeyState((CInt(on_off_fov_3p)))) <> 0 AndAlso (GetKeyState((CInt(on_off_fov_3p)))) <> 1 Then
+        Dim down_fov_3p As Boolean = (GetKeyState((CInt(on_off_fov_3p)))) <> 0 AndAlso (GetKeyState((CInt(on_off_fov_3p)))) <> 1
+        If down_fov_3p AndAlso Not held_fov_3p Then
             If Fov_3p_check.Enabled = False Then
                 Fov_3p_check.Enabled = True
             Else
@@ -858,6 +869,7 @@ Public Class Form1
                 Fov_3p_check.Enabled = False
             End If
         End If
+        held_fov_3p = down_fov_3p
 
     End Sub
 

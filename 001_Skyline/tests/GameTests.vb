@@ -6,7 +6,8 @@ Public Class GameTests
 
     <Fact>
     Public Sub ThirdPersonWritesHeightAndViewAndOffRestoresFirstPerson()
-        Press("KP_5")
+        Press("KP_5", 2) ' held over two ticks, it still switches on only once
+        Assert.True(Main.Third_check.Enabled)
         Tick(Main.Third_check)
         Assert.True(GameWrote("height 1"))
         Assert.True(GameWrote("view -4.83184e+10"))

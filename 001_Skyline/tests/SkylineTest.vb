@@ -82,14 +82,17 @@ Public MustInherit Class SkylineTest
         Raise(timer, "OnTick", EventArgs.Empty)
     End Sub
 
-    ''' <summary>Holds an X key down while Timer1 ticks once.</summary>
-    Protected Sub Press(ByVal key As String)
+    ''' <summary>Holds an X key down while Timer1 ticks (once unless told), then lets it go and ticks once more.</summary>
+    Protected Sub Press(ByVal key As String, Optional ByVal ticks As Integer = 1)
         Process.Start("xdotool", "keydown " & key).WaitForExit()
         Try
-            Tick(Main.Timer1)
+            For i As Integer = 1 To ticks
+                Tick(Main.Timer1)
+            Next
         Finally
             Process.Start("xdotool", "keyup " & key).WaitForExit()
         End Try
+        Tick(Main.Timer1)
     End Sub
 
     ''' <summary>
