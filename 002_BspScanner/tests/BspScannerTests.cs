@@ -62,14 +62,36 @@ namespace BspScannerTests
             form.ExtractBsp(extracted);
             byte[] written = File.ReadAllBytes(extracted);
             byte[] expected = new byte[16].Concat(TestMap.BspData()).ToArray();
-            // Top-level pointers are rebased on the 16-byte header, nested ones (the ID list) are not.
+            // Top-level and nested pointers (the ID list) alike are rebased past the 16-byte header.
             foreach (int[] p in TestMap.Pointers)
-                TestMap.Put(expected, 16 + p[0], unchecked((int)0x800AB000) + p[1] + (p[0] == 796 ? 0 : 16));
+                TestMap.Put(expected, 16 + p[0], unchecked((int)0x800AB000) + p[1] + 16);
             Assert.Equal(expected, written);
             XElement xml = XElement.Load(extracted + ".xml");
             Assert.Equal("structure\\test_bsp", (string)xml.Attribute("TagName"));
             Assert.Equal(new[] { "Collision Materials", "Collision Bsp", "Bsp Model 1", "Unknown 328", "Unknown 336", "Nested Reflex" },
                          xml.Elements("Reflexive").Select(r => (string)r.Attribute("Description")));
+            File.Delete(extracted);
+            File.Delete(extracted + ".xml");
+        }
+
+        [Fact]
+        public void StructureReadsNoNestedBlocksOfAnEmptyParentAndStepsRawDataByChunk()
+        {
+            byte[] data = TestMap.BspData();
+            // Collision Bsp empty, so its nested fields would be read from the header; Bsp Model 1
+            // with a second 176-byte chunk, whose raw offset and size lead it.
+            TestMap.Put(data, 20, 0);
+            TestMap.Put(data, 24, 0);
+            TestMap.Put(data, 156, 2);
+            TestMap.Put(data, 660 + 176, 0x1234);
+            TestMap.Put(data, 660 + 180, 0x56);
+            Structure structure = new Structure(location, new MemoryStream(data), TestMap.BspMagic, "test_bsp");
+            structure.Load_H2V_Structure();
+            structure.Load_H2V_Raw_Data();
+            Assert.Equal(new[] { 0x1234, 0x56, 660 + 176 }, new[] { structure.raw_data[1].offset, structure.raw_data[1].size, structure.raw_data[1].pointer });
+            string extracted = Path.GetTempFileName();
+            structure.Extract(extracted, 0);
+            Assert.DoesNotContain("Collision Bsp", XElement.Load(extracted + ".xml").Elements("Reflexive").Select(r => (string)r.Attribute("Parent")));
             File.Delete(extracted);
             File.Delete(extracted + ".xml");
         }

@@ -89,25 +89,29 @@ namespace projLite
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 20, 68, magic, "Collision Bsp");
             reflexives.Add(reflexive);
-            reflexive.nested_reflexives = new List<Reflexive>();
             // Nested entries are read from the parent's first chunk, at translation plus the field
-            // offset.
-            Reflexive nested_reflexive = new Reflexive(ref br, reflexive.translation, 8, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 8, 16, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 16, 4, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 24, 4, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 32, 16, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 40, 8, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 48, 12, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 56, 16, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
+            // offset, and skipped when the parent is empty, as for Weather Polyhedral below.
+            Reflexive nested_reflexive;
+            if (reflexive.translation != 0)
+            {
+                reflexive.nested_reflexives = new List<Reflexive>();
+                nested_reflexive = new Reflexive(ref br, reflexive.translation, 8, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 8, 16, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 16, 4, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 24, 4, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 32, 16, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 40, 8, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 48, 12, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 56, 16, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+            }
             reflexive = new Reflexive(ref br, 44, 8, magic, "Leaves");
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 76, 8, magic, "Leaf Surfaces");
@@ -116,9 +120,12 @@ namespace projLite
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 92, 36, magic, "Cluster Portals");
             reflexives.Add(reflexive);
-            reflexive.nested_reflexives = new List<Reflexive>();
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 28, 12, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
+            if (reflexive.translation != 0)
+            {
+                reflexive.nested_reflexives = new List<Reflexive>();
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 28, 12, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+            }
             reflexive = new Reflexive(ref br, 100, 24, magic, "Environment Stuff");
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 132, 120, magic, "Weather Pallete");
@@ -138,13 +145,16 @@ namespace projLite
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 156, 176, magic, "Bsp Model 1");
             reflexives.Add(reflexive);
-            reflexive.nested_reflexives = new List<Reflexive>();
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 56, 16, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 132, 8, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 140, 8, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
+            if (reflexive.translation != 0)
+            {
+                reflexive.nested_reflexives = new List<Reflexive>();
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 56, 16, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 132, 8, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 140, 8, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+            }
             reflexive = new Reflexive(ref br, 164, 32, magic, "Bsp Textures");
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 172, 2, magic, "Unknown 172");
@@ -194,30 +204,42 @@ namespace projLite
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 328, 20, magic, "Unknown 328");
             reflexives.Add(reflexive);
-            reflexive.nested_reflexives = new List<Reflexive>();
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 12, 4, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
+            if (reflexive.translation != 0)
+            {
+                reflexive.nested_reflexives = new List<Reflexive>();
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 12, 4, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+            }
             reflexive = new Reflexive(ref br, 336, 20, magic, "Unknown 336");
             reflexives.Add(reflexive);
-            reflexive.nested_reflexives = new List<Reflexive>();
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 12, 4, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
+            if (reflexive.translation != 0)
+            {
+                reflexive.nested_reflexives = new List<Reflexive>();
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 12, 4, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+            }
             reflexive = new Reflexive(ref br, 344, 20, magic, "Unknown 344");
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 464, 88, magic, "Unknown 464");
             reflexives.Add(reflexive);
-            reflexive.nested_reflexives = new List<Reflexive>();
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 64, 84, magic, "Nested Reflex");
-            reflexive.nested_reflexives.Add(nested_reflexive);
+            if (reflexive.translation != 0)
+            {
+                reflexive.nested_reflexives = new List<Reflexive>();
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 64, 84, magic, "Nested Reflex");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+            }
             reflexive = new Reflexive(ref br, 480, 1, magic, "Unknown 480");
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 524, 32, magic, "Unknown 524");
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 532, 32, magic, "Water");
             reflexives.Add(reflexive);
-            reflexive.nested_reflexives = new List<Reflexive>();
-            nested_reflexive = new Reflexive(ref br, reflexive.translation + 32, 16, magic, "Resource Info");
-            reflexive.nested_reflexives.Add(nested_reflexive);
+            if (reflexive.translation != 0)
+            {
+                reflexive.nested_reflexives = new List<Reflexive>();
+                nested_reflexive = new Reflexive(ref br, reflexive.translation + 32, 16, magic, "Resource Info");
+                reflexive.nested_reflexives.Add(nested_reflexive);
+            }
             reflexive = new Reflexive(ref br, 540, 16, magic, "Unknown 540");
             reflexives.Add(reflexive);
             reflexive = new Reflexive(ref br, 548, 52, magic, "Unknown 548");
@@ -249,7 +271,7 @@ namespace projLite
             Reflexive r = reflexives[10];
             for (int i = 0; i < r.chunk_count; i++)
             {
-                br.BaseStream.Position = r.translation + (i * 40);
+                br.BaseStream.Position = r.translation + (i * 176);
                 // The two reads advance 8 bytes, so pointer is the position of the pair itself.
                 raw = new Raw_Data(br.ReadInt32(), br.ReadInt32(), (int)br.BaseStream.Position - 8);
                 raw_data.Add(raw);
@@ -287,7 +309,7 @@ namespace projLite
                                 if (nested_r.chunk_count != 0)
                                 {
                                     bw.BaseStream.Position = (16 + nested_r.offset) + 4;
-                                    bw.Write(nested_r.translation + newMagic);
+                                    bw.Write(16 + nested_r.translation + newMagic);
                                 }
                             }
                         }
