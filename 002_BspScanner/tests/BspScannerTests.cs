@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -42,6 +43,31 @@ namespace BspScannerTests
             Assert.Equal(-1, form.Map.findIndexNumberByID(TestMap.UnknownId));
         }
 
+        private static IEnumerable<Control> Controls(Control parent)
+        {
+            foreach (Control child in parent.Controls)
+                foreach (Control control in Controls(child).Prepend(child))
+                    yield return control;
+        }
+
+        /// <summary>Runs action, answering the save dialog it opens with location.</summary>
+        private static void SavingTo(string location, Action action)
+        {
+            Timer poll = new Timer { Interval = 50 };
+            poll.Tick += (sender, e) =>
+            {
+                Form dialog = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Modal);
+                if (dialog == null)
+                    return;
+                poll.Stop();
+                Controls(dialog).OfType<ComboBox>().First(c => c.DropDownStyle == ComboBoxStyle.DropDown).Text = location;
+                Controls(dialog).OfType<Button>().First(b => b.Text == "Save").PerformClick();
+            };
+            poll.Start();
+            action();
+            poll.Dispose();
+        }
+
         [Fact]
         public void TagConverterListsThePointersAndRemoveFromListDropsTheSelected()
         {
@@ -52,6 +78,18 @@ namespace BspScannerTests
             Field<Button>(converter, "btnRFList").PerformClick();
             Assert.Equal(TestMap.Pointers.Length - 1, pointers.Items.Count);
             Assert.DoesNotContain("Reflex At 24 Trans 592", pointers.Items.Cast<string>());
+            // Save Meta rebases the pointers still listed on the magic typed in New Magic.
+            Field<TextBox>(converter, "txtNewMagic").Text = "4096";
+            string saved = Path.GetTempFileName();
+            File.Delete(saved);
+            SavingTo(saved, () => Field<Button>(converter, "btnSaveMeta").PerformClick());
+            byte[] expected = new byte[16].Concat(TestMap.BspData()).ToArray();
+            TestMap.Put(expected, 0, TestMap.BspSize + 16);
+            TestMap.Put(expected, 12, 0x73627370);
+            foreach (int[] p in TestMap.Pointers.Where(p => p[0] != 24))
+                TestMap.Put(expected, 16 + p[0], 4096 + p[1] + 16);
+            Assert.Equal(expected, File.ReadAllBytes(saved));
+            File.Delete(saved);
             converter.Dispose();
         }
 

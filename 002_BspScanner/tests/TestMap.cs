@@ -28,6 +28,8 @@ namespace BspScannerTests
             Put(data, 660 + 132, 3);
             foreach (int[] pointer in Pointers)
                 Put(data, pointer[0], BspMagic + pointer[1]);
+            // A value in the pointer range with no count before it, which is not a pointer.
+            Put(data, 0, BspMagic + 8);
             // Bsp.scanIds reads each ID 16 bytes past where the list's pointer says.
             int[] ids = { BitmapId, UnknownId, ShaderId };
             for (int j = 0; j < ids.Length; j++)

@@ -65,7 +65,7 @@ namespace projLite
         }
         /// <summary>
         /// Writes the chosen BSP's data to location, its pointers rebased on the magic that Save
-        /// Meta also writes, and its blocks described in location + ".xml".
+        /// Meta writes by default, and its blocks described in location + ".xml".
         /// </summary>
         public void ExtractBsp(string location)
         {

@@ -31,8 +31,9 @@ namespace BspScanner.Tag_Converter
         }
         /// <summary>
         /// Treats every 4-byte value strictly between orig_magic and orig_magic + m.Size as a
-        /// pointer, except at the excluded position range. For example, with orig_magic 1000 and
-        /// Size 500, the value 1200 is listed as Trans 200.
+        /// pointer, except at the excluded position range and in the first four bytes, which have no
+        /// count before them. For example, with orig_magic 1000 and Size 500, the value 1200 is
+        /// listed as Trans 200.
         /// </summary>
         public void Scan()
         {
@@ -41,7 +42,7 @@ namespace BspScanner.Tag_Converter
             while (br.BaseStream.Position < br.BaseStream.Length)
             {
                 int value = br.ReadInt32();
-                if (value < orig_magic + m.Size && value > orig_magic && (br.BaseStream.Position <= 0x42D60 || br.BaseStream.Position >= 0x820D4))
+                if (br.BaseStream.Position >= 6 && value < orig_magic + m.Size && value > orig_magic && (br.BaseStream.Position <= 0x42D60 || br.BaseStream.Position >= 0x820D4))
                 {
                     // Steps back to the 16-bit value just before the pointer, and lists the entry
                     // only when that value is 0. After this read, Position is the pointer's own
@@ -185,8 +186,9 @@ namespace BspScanner.Tag_Converter
 
         private void btnSaveMeta_Click(object sender, EventArgs e)
         {
-            // unchecked is required because 0x800AB000 is above int.MaxValue.
-            new_magic = unchecked((int)0x800AB000);
+            // unchecked is required because 0x800AB000 is above int.MaxValue. A magic typed in New
+            // Magic, in decimal as Original Magic shows it, takes its place.
+            new_magic = txtNewMagic.Text == "" ? unchecked((int)0x800AB000) : int.Parse(txtNewMagic.Text);
             SaveFileDialog sfd = new SaveFileDialog();
             if (sfd.ShowDialog() == DialogResult.OK)
             {
