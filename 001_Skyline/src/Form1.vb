@@ -791,7 +791,6 @@ Public Class Form1
                 Me.Degrees_1p.Text = RadianToDegree(CSng(Radian_1p.Text))
                 Dim number As Double = Convert.ToDouble(Degrees_1p.Text)
                 number = Math.Round(number, 0)
-                Dim LabelText As String = Convert.ToString(number)
                 Degrees_1p.Text = number
 
             End If
@@ -807,7 +806,6 @@ Public Class Form1
                 Me.Degrees_1p.Text = RadianToDegree(CSng(Radian_1p.Text))
                 Dim number As Double = Convert.ToDouble(Degrees_1p.Text)
                 number = Math.Round(number, 0)
-                Dim LabelText As String = Convert.ToString(number)
                 Degrees_1p.Text = number
             End If
 
@@ -823,7 +821,6 @@ Public Class Form1
                 Dim number As Double = Convert.ToDouble(Label6.Text)
 
                 number = Math.Round(number, 0)
-                Dim LabelText As String = Convert.ToString(number)
                 Label6.Text = number
             End If
         End If
@@ -835,7 +832,6 @@ Public Class Form1
                 Dim number As Double = Convert.ToDouble(Label6.Text)
 
                 number = Math.Round(number, 0)
-                Dim LabelText As String = Convert.ToString(number)
                 Label6.Text = number
             End If
         End If
@@ -967,8 +963,6 @@ Public Class Form1
         Dim number As Double = Convert.ToDouble(Label6.Text)
         number = Math.Round(number, 0)
 
-        Dim LabelText As String = Convert.ToString(number)
-
         Label6.Text = number
 
     End Sub
@@ -981,8 +975,6 @@ Public Class Form1
         Me.Degrees_1p.Text = RadianToDegree(CSng(Radian_1p.Text))
         Dim number As Double = Convert.ToDouble(Degrees_1p.Text)
         number = Math.Round(number, 0)
-
-        Dim LabelText As String = Convert.ToString(number)
 
         Degrees_1p.Text = number
     End Sub
