@@ -49,11 +49,6 @@ Public Class Form1
     Dim height_3p_down As Keys
 
     ''' <summary>
-    ''' Scratch byte that the rebind handlers use to carry the chosen key code into a Keys field.
-    ''' </summary>
-    Dim hey As Byte
-
-    ''' <summary>
     ''' Whether each toggle hotkey was down on the previous Timer1 tick, so that a held toggle
     ''' flips only once.
     ''' </summary>
@@ -886,13 +881,11 @@ Public Class Form1
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""Third Person On/Off"" will now be referenced back to: " & on_off_3p.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                hey = 0
                 Dim keyz As Byte
-                ' Convert.ToByte limits codes to 0–255. The byte then widens to the Keys enum
-                ' through hey, and the same byte is stored in My.Settings.
+                ' Convert.ToByte limits codes to 0–255. The byte then widens to the Keys enum,
+                ' and the same byte is stored in My.Settings.
                 keyz = Convert.ToByte(byte_key.Text)
-                hey = keyz
-                on_off_3p = hey
+                on_off_3p = keyz
                 My.Settings.key_3p = keyz
                 ' Keys.ToString shows the enum name (for example "NumPad8") rather than the
                 ' number.
@@ -1006,11 +999,9 @@ Public Class Form1
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""Height Up"" will now be referenced back to: " & height_3p_up.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                hey = 0
                 Dim keyz As Byte
                 keyz = Convert.ToByte(byte_key.Text)
-                hey = keyz
-                height_3p_up = hey
+                height_3p_up = keyz
                 My.Settings.key_height_up = keyz
                 Height_up.Text = height_3p_up.ToString
                 byte_key.Text = "none"
@@ -1027,11 +1018,9 @@ Public Class Form1
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""Height Down"" will now be referenced back to: " & height_3p_down.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                hey = 0
                 Dim keyz As Byte
                 keyz = Convert.ToByte(byte_key.Text)
-                hey = keyz
-                height_3p_down = hey
+                height_3p_down = keyz
                 My.Settings.key_height_down = keyz
                 Height_Down.Text = height_3p_down.ToString
                 byte_key.Text = "none"
@@ -1050,11 +1039,9 @@ Public Class Form1
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""1P Fov In"" will now be referenced back to: " & fov_1p_in_key.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                hey = 0
                 Dim keyz As Byte
                 keyz = Convert.ToByte(byte_key.Text)
-                hey = keyz
-                fov_1p_in_key = hey
+                fov_1p_in_key = keyz
                 My.Settings.key_fov_1p_in = keyz
                 fov_1p_in.Text = fov_1p_in_key.ToString
                 byte_key.Text = "none"
@@ -1071,11 +1058,9 @@ Public Class Form1
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""1P Fov Out"" will now be referenced back to: " & fov_1p_out_key.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                hey = 0
                 Dim keyz As Byte
                 keyz = Convert.ToByte(byte_key.Text)
-                hey = keyz
-                fov_1p_out_key = hey
+                fov_1p_out_key = keyz
                 My.Settings.key_fov_1p_out = keyz
                 fov_1p_out.Text = fov_1p_out_key.ToString
                 byte_key.Text = "none"
@@ -1092,11 +1077,9 @@ Public Class Form1
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""3P Fov In"" will now be referenced back to: " & fov_3p_in_key.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                hey = 0
                 Dim keyz As Byte
                 keyz = Convert.ToByte(byte_key.Text)
-                hey = keyz
-                fov_3p_in_key = hey
+                fov_3p_in_key = keyz
                 My.Settings.key_fov_3p_in = keyz
                 fov_3p_in.Text = fov_3p_in_key.ToString
                 byte_key.Text = "none"
@@ -1113,11 +1096,9 @@ Public Class Form1
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""3P Fov Out"" will now be referenced back to: " & fov_3p_out_key.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                hey = 0
                 Dim keyz As Byte
                 keyz = Convert.ToByte(byte_key.Text)
-                hey = keyz
-                fov_3p_out_key = hey
+                fov_3p_out_key = keyz
                 My.Settings.key_fov_3p_out = keyz
                 fov_3p_out.Text = fov_3p_out_key.ToString
                 byte_key.Text = "none"
@@ -1136,11 +1117,9 @@ Public Class Form1
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""1P Fov On/Off"" will now be referenced back to: " & on_off_fov_1p.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                hey = 0
                 Dim keyz As Byte
                 keyz = Convert.ToByte(byte_key.Text)
-                hey = keyz
-                on_off_fov_1p = hey
+                on_off_fov_1p = keyz
                 My.Settings.key_fov_1p = keyz
                 FOV_1p_on_off.Text = on_off_fov_1p.ToString
                 byte_key.Text = "none"
@@ -1157,11 +1136,9 @@ Public Class Form1
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""3P Fov On/Off"" will now be referenced back to: " & on_off_fov_3p.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                hey = 0
                 Dim keyz As Byte
                 keyz = Convert.ToByte(byte_key.Text)
-                hey = keyz
-                on_off_fov_3p = hey
+                on_off_fov_3p = keyz
                 My.Settings.key_fov_3p = keyz
                 FOV_3p_on_off.Text = on_off_fov_3p.ToString
                 byte_key.Text = "none"
