@@ -742,7 +742,7 @@ Public Class Form1
 
         ' Hotkeys n shit
 
-        Dim down_3p As Boolean = (GetKeyState((CInt(on_off_3p)))) <> 0 AndAlso (GetKeyState((CInt(on_off_3p)))) <> 1
+        Dim down_3p As Boolean = GetKeyState(on_off_3p) <> 0 AndAlso GetKeyState(on_off_3p) <> 1
         If down_3p AndAlso Not held_3p Then
             ' Enabling Third_check starts the continuous view and height writes. When disabling,
             ' the first-person value is written before the timer stops, so the game is not left in
@@ -757,7 +757,7 @@ Public Class Form1
         End If
         held_3p = down_3p
 
-        If (GetKeyState((CInt(height_3p_up)))) <> 0 AndAlso (GetKeyState((CInt(height_3p_up)))) <> 1 Then
+        If GetKeyState(height_3p_up) <> 0 AndAlso GetKeyState(height_3p_up) <> 1 Then
             ' Capped at 5 because with HScrollBar3.Maximum = 14 and the default LargeChange of 10,
             ' the highest value a user can reach is 14 − 10 + 1 = 5. The hotkey stays within the
             ' slider's range.
@@ -767,7 +767,7 @@ Public Class Form1
             End If
         End If
 
-        If (GetKeyState((CInt(height_3p_down)))) <> 0 AndAlso (GetKeyState((CInt(height_3p_down)))) <> 1 Then
+        If GetKeyState(height_3p_down) <> 0 AndAlso GetKeyState(height_3p_down) <> 1 Then
             If Me.HScrollBar3.Value > 0 Then
                 Me.HScrollBar3.Value -= 1
                 Label15.Text = HScrollBar3.Value
@@ -776,7 +776,7 @@ Public Class Form1
 
         ' The Scroll event does not fire when Value changes in code, so the radian and degree
         ' labels are refreshed here by hand, exactly as HScrollBar2_Scroll does.
-        If (GetKeyState((CInt(fov_1p_out_key)))) <> 0 AndAlso (GetKeyState((CInt(fov_1p_out_key)))) <> 1 Then
+        If GetKeyState(fov_1p_out_key) <> 0 AndAlso GetKeyState(fov_1p_out_key) <> 1 Then
             If Me.HScrollBar2.Value > 0 Then
                 HScrollBar2.Value -= 1
 
@@ -792,7 +792,7 @@ Public Class Form1
 
         End If
 
-        If (GetKeyState((CInt(fov_1p_in_key)))) <> 0 AndAlso (GetKeyState((CInt(fov_1p_in_key)))) <> 1 Then
+        If GetKeyState(fov_1p_in_key) <> 0 AndAlso GetKeyState(fov_1p_in_key) <> 1 Then
             ' 192 is the highest reachable slider value (Maximum 201 − LargeChange 10 + 1), which
             ' is 1.92 rad ≈ 110°.
             If Me.HScrollBar2.Value < 192 Then
@@ -806,7 +806,7 @@ Public Class Form1
 
 
         End If
-        If (GetKeyState((CInt(fov_3p_out_key)))) <> 0 AndAlso (GetKeyState((CInt(fov_3p_out_key)))) <> 1 Then
+        If GetKeyState(fov_3p_out_key) <> 0 AndAlso GetKeyState(fov_3p_out_key) <> 1 Then
             ' For third person, the "out" key raises the slider value and the "in" key lowers it.
             ' Both write Label7 and Label6, which Fov_3p_check and write_fov_3p read.
             If Me.HScrollBar1.Value < 192 Then
@@ -819,7 +819,7 @@ Public Class Form1
                 Label6.Text = number
             End If
         End If
-        If (GetKeyState((CInt(fov_3p_in_key)))) <> 0 AndAlso (GetKeyState((CInt(fov_3p_in_key)))) <> 1 Then
+        If GetKeyState(fov_3p_in_key) <> 0 AndAlso GetKeyState(fov_3p_in_key) <> 1 Then
             If Me.HScrollBar1.Value > 0 Then
                 HScrollBar1.Value -= 1
                 Me.Label7.Text = HScrollBar1.Value / 100
@@ -833,7 +833,7 @@ Public Class Form1
 
         ' When switching off, the 70° default is restored only if a value has actually been read
         ' (the label no longer shows its designer text) and that value is not already 1.22.
-        Dim down_fov_1p As Boolean = (GetKeyState((CInt(on_off_fov_1p)))) <> 0 AndAlso (GetKeyState((CInt(on_off_fov_1p)))) <> 1
+        Dim down_fov_1p As Boolean = GetKeyState(on_off_fov_1p) <> 0 AndAlso GetKeyState(on_off_fov_1p) <> 1
         If down_fov_1p AndAlso Not held_fov_1p Then
             If Fov_1p_check.Enabled = False Then
                 Fov_1p_check.Enabled = True
@@ -849,7 +849,7 @@ Public Class Form1
 
         ' Same toggle as the first-person one, but checked against fov_3p_value and restored
         ' through Set_fov_3p_default.
-        Dim down_fov_3p As Boolean = (GetKeyState((CInt(on_off_fov_3p)))) <> 0 AndAlso (GetKeyState((CInt(on_off_fov_3p)))) <> 1
+        Dim down_fov_3p As Boolean = GetKeyState(on_off_fov_3p) <> 0 AndAlso GetKeyState(on_off_fov_3p) <> 1
         If down_fov_3p AndAlso Not held_fov_3p Then
             If Fov_3p_check.Enabled = False Then
                 Fov_3p_check.Enabled = True
