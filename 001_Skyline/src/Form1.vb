@@ -123,9 +123,9 @@ Public Class Form1
             bytehp = BitConverter.GetBytes(Reka(0))
             longReka(0) = BitConverter.ToInt32(bytehp, 0)
 
-            ' Asks for the 4 target bytes to become read-write (4 is the PAGE_READWRITE value
-            ' declared above) before writing. The returned status is not checked.
-            Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
+            ' Asks for the 4 target bytes to become read-write before writing. The returned status
+            ' is not checked.
+            Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             ' Copies exactly 4 bytes from the packed integer into the game. Any failure here, or
             ' anywhere in the Try, is swallowed, which leaves the game unchanged without notice.
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
@@ -166,7 +166,7 @@ Public Class Form1
             bytehp = BitConverter.GetBytes(Reka(0))
             longReka(0) = BitConverter.ToInt32(bytehp, 0)
 
-            Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
+            Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
             Call CloseHandle(handle)
 
@@ -259,7 +259,7 @@ Public Class Form1
             bytehp = BitConverter.GetBytes(Reka(0))
             longReka(0) = BitConverter.ToInt32(bytehp, 0)
 
-            Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
+            Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
             Call CloseHandle(handle)
 
@@ -297,7 +297,7 @@ Public Class Form1
             bytehp = BitConverter.GetBytes(Reka(0))
             longReka(0) = BitConverter.ToInt32(bytehp, 0)
 
-            Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
+            Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
             Call CloseHandle(handle)
 
@@ -338,7 +338,7 @@ Public Class Form1
             bytehp = BitConverter.GetBytes(Reka(0))
             longReka(0) = BitConverter.ToInt32(bytehp, 0)
 
-            Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
+            Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
             Call CloseHandle(handle)
 
@@ -372,7 +372,7 @@ Public Class Form1
             bytehp = BitConverter.GetBytes(Reka(0))
             longReka(0) = BitConverter.ToInt32(bytehp, 0)
 
-            Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
+            Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
             Call CloseHandle(handle)
 
@@ -406,7 +406,7 @@ Public Class Form1
             bytehp = BitConverter.GetBytes(Reka(0))
             longReka(0) = BitConverter.ToInt32(bytehp, 0)
 
-            Call VirtualProtectEx(handle, Ereket(0), 4, 4, 0)
+            Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
             Call CloseHandle(handle)
 
