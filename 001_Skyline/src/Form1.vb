@@ -535,10 +535,10 @@ Public Class Form1
             mycrapper_here_1p_pointer.Text = Reka(0)
 
 
-            Dim var_1 As Integer
-            var_1 = CInt(mycrapper_here_1p_pointer.Text)
-            var_1 = 976 + var_1
-            mycrapper_here_1p_pointer.Text = var_1
+            Dim pointer As Integer
+            pointer = CInt(mycrapper_here_1p_pointer.Text)
+            pointer = 976 + pointer
+            mycrapper_here_1p_pointer.Text = pointer
 
         Catch ex As Exception
             If mycrapper_here_1p_pointer.Text = 1017 Then
@@ -723,8 +723,8 @@ Public Class Form1
             ' Two bytes is one UTF-16 code unit, decoded by Encoding.Unicode on the next lines.
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 2, 0)
             bytehp = BitConverter.GetBytes(longReka(0))
-            Dim song As String = System.Text.Encoding.Unicode.GetString(bytehp)
-            Me.Box_Map_Name.Paste(song)
+            Dim character As String = System.Text.Encoding.Unicode.GetString(bytehp)
+            Me.Box_Map_Name.Paste(character)
             ' Advances by one UTF-16 unit for the next character.
             Ereket(0) += 2
 
