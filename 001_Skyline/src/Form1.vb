@@ -875,9 +875,9 @@ Public Class Form1
 
         Keys_dialog.Text = "Set Hotkey for: Third Person On/Off"
 
-        Dim getlost As DialogResult = Keys_dialog.ShowDialog()
+        Dim result As DialogResult = Keys_dialog.ShowDialog()
 
-        If getlost = DialogResult.OK Then
+        If result = DialogResult.OK Then
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""Third Person On/Off"" will now be referenced back to: " & on_off_3p.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
@@ -993,9 +993,9 @@ Public Class Form1
 
     Private Sub Height_up_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Height_up.Click
         Keys_dialog.Text = "Set Hotkey for: Height up"
-        Dim getlost As DialogResult = Keys_dialog.ShowDialog()
+        Dim result As DialogResult = Keys_dialog.ShowDialog()
 
-        If getlost = DialogResult.OK Then
+        If result = DialogResult.OK Then
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""Height Up"" will now be referenced back to: " & height_3p_up.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
@@ -1012,9 +1012,9 @@ Public Class Form1
 
     Private Sub Height_Down_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Height_Down.Click
         Keys_dialog.Text = "Set Hotkey for: Height Down"
-        Dim getlost As DialogResult = Keys_dialog.ShowDialog()
+        Dim result As DialogResult = Keys_dialog.ShowDialog()
 
-        If getlost = DialogResult.OK Then
+        If result = DialogResult.OK Then
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""Height Down"" will now be referenced back to: " & height_3p_down.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
@@ -1033,9 +1033,9 @@ Public Class Form1
 
     Private Sub fov_1p_in_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fov_1p_in.Click
         Keys_dialog.Text = "Set Hotkey for: 1P Fov In"
-        Dim getlost As DialogResult = Keys_dialog.ShowDialog()
+        Dim result As DialogResult = Keys_dialog.ShowDialog()
 
-        If getlost = DialogResult.OK Then
+        If result = DialogResult.OK Then
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""1P Fov In"" will now be referenced back to: " & fov_1p_in_key.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
@@ -1052,9 +1052,9 @@ Public Class Form1
 
     Private Sub fov_1p_out_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fov_1p_out.Click
         Keys_dialog.Text = "Set Hotkey for: 1P Fov Out"
-        Dim getlost As DialogResult = Keys_dialog.ShowDialog()
+        Dim result As DialogResult = Keys_dialog.ShowDialog()
 
-        If getlost = DialogResult.OK Then
+        If result = DialogResult.OK Then
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""1P Fov Out"" will now be referenced back to: " & fov_1p_out_key.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
@@ -1071,9 +1071,9 @@ Public Class Form1
 
     Private Sub fov_3p_in_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fov_3p_in.Click
         Keys_dialog.Text = "Set Hotkey for: 3P Fov In"
-        Dim getlost As DialogResult = Keys_dialog.ShowDialog()
+        Dim result As DialogResult = Keys_dialog.ShowDialog()
 
-        If getlost = DialogResult.OK Then
+        If result = DialogResult.OK Then
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""3P Fov In"" will now be referenced back to: " & fov_3p_in_key.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
@@ -1090,9 +1090,9 @@ Public Class Form1
 
     Private Sub fov_3p_out_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fov_3p_out.Click
         Keys_dialog.Text = "Set Hotkey for: 3P Fov Out"
-        Dim getlost As DialogResult = Keys_dialog.ShowDialog()
+        Dim result As DialogResult = Keys_dialog.ShowDialog()
 
-        If getlost = DialogResult.OK Then
+        If result = DialogResult.OK Then
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""3P Fov Out"" will now be referenced back to: " & fov_3p_out_key.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
@@ -1111,9 +1111,9 @@ Public Class Form1
 
     Private Sub FOV_1p_on_off_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FOV_1p_on_off.Click
         Keys_dialog.Text = "Set Hotkey for: 1P Fov On/Off"
-        Dim getlost As DialogResult = Keys_dialog.ShowDialog()
+        Dim result As DialogResult = Keys_dialog.ShowDialog()
 
-        If getlost = DialogResult.OK Then
+        If result = DialogResult.OK Then
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""1P Fov On/Off"" will now be referenced back to: " & on_off_fov_1p.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
@@ -1130,9 +1130,9 @@ Public Class Form1
 
     Private Sub FOV_3p_on_off_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FOV_3p_on_off.Click
         Keys_dialog.Text = "Set Hotkey for: 3P Fov On/Off"
-        Dim getlost As DialogResult = Keys_dialog.ShowDialog()
+        Dim result As DialogResult = Keys_dialog.ShowDialog()
 
-        If getlost = DialogResult.OK Then
+        If result = DialogResult.OK Then
             If byte_key.Text = "none" Then
                 MessageBox.Show("Hotkey was invalid and was not set. Hotkey for: ""3P Fov On/Off"" will now be referenced back to: " & on_off_fov_3p.ToString & ".", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
