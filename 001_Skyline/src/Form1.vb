@@ -712,7 +712,7 @@ Public Class Form1
         Dim longReka(1) As Long
         Dim bytehp() As Byte = Nothing
 
-        Ereket(0) = CInt(Me.TextBox2.Text + 9925484)
+        Ereket(0) = Me.TextBox2.Text + 9925484
 
         ' The box is cleared first because Paste inserts at the caret, so each pass appends one
         ' more unit.
