@@ -89,6 +89,7 @@ Public Class Form1
     ''' </summary>
     Sub Set_view_first_dead()
 
+        Dim handle As IntPtr
         Try
             ' GetProcessesByName takes the name without ".exe". If several processes match, only
             ' the first is used.
@@ -98,7 +99,7 @@ Public Class Form1
             End If
             ' OpenProcess returns zero on failure, so the write is skipped rather than attempted
             ' on an invalid handle.
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -129,11 +130,13 @@ Public Class Form1
             ' Copies exactly 4 bytes from the packed integer into the game. Any failure here, or
             ' anywhere in the Try, is swallowed, which leaves the game unchanged without notice.
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
 
         Catch ex As Exception
 
+        Finally
+            ' Closes the handle however the Try ends, a failed conversion included.
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
 
@@ -143,12 +146,13 @@ Public Class Form1
     ''' on.
     ''' </summary>
     Sub Set_View_third()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -168,10 +172,11 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
         Catch ex As Exception
 
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
     ''' <summary>
@@ -179,12 +184,13 @@ Public Class Form1
     ''' as a Single in the hidden Label2.
     ''' </summary>
     Sub Get_FoV()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -199,7 +205,6 @@ Public Class Form1
             ' The read goes into a Long. GetBytes(Long) returns 8 little-endian bytes, and
             ' ToSingle decodes only the first 4, which are exactly the 4 that were read.
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToSingle(bytehp, 0)
 
@@ -207,6 +212,8 @@ Public Class Form1
 
         Catch ex As Exception
 
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
     ''' <summary>
@@ -237,12 +244,13 @@ Public Class Form1
     ''' = "3" is written as 3.0. Get_3p_height reads the same address back.
     ''' </summary>
     Sub Set_height()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -261,12 +269,13 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
 
         Catch ex As Exception
 
 
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
 
@@ -275,12 +284,13 @@ Public Class Form1
     ''' Get_FoV_3p reads the same address.
     ''' </summary>
     Sub write_fov_3p()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -299,12 +309,13 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
 
         Catch ex As Exception
 
 
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
 
@@ -315,12 +326,13 @@ Public Class Form1
     ''' stale or missing.
     ''' </summary>
     Sub write_fov_1p()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -340,10 +352,11 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
 
         Catch ex As Exception
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
     ''' <summary>
@@ -351,12 +364,13 @@ Public Class Form1
     ''' address. Timer1 calls it when first-person field of view is switched off.
     ''' </summary>
     Sub Set_fov_1p_default()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -374,10 +388,11 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
 
         Catch ex As Exception
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
     ''' <summary>
@@ -385,12 +400,13 @@ Public Class Form1
     ''' calls it when third-person field of view is switched off.
     ''' </summary>
     Sub Set_fov_3p_default()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -408,11 +424,12 @@ Public Class Form1
 
             Call VirtualProtectEx(handle, Ereket(0), 4, PAGE_READWRITE, 0)
             Call WriteProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
 
         Catch ex As Exception
 
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
     ''' <summary>
@@ -422,12 +439,13 @@ Public Class Form1
     ''' Box_Map_Name beforehand.
     ''' </summary>
     Sub Get_FoV_pointer_1p()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -515,7 +533,6 @@ Public Class Form1
             ' and writers do nothing rather than use another map's slot.
             If map_identity = 0 Then
                 mycrapper_here_1p_pointer.Text = "crapper"
-                Call CloseHandle(handle)
                 Exit Sub
             End If
 
@@ -525,7 +542,6 @@ Public Class Form1
             Ereket(0) = TextBox2.Text + map_identity
 
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToInt32(bytehp, 0)
@@ -544,6 +560,8 @@ Public Class Form1
             If mycrapper_here_1p_pointer.Text = 1017 Then
                 MessageBox.Show("Put something here u lazy ass D:")
             End If
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
 
@@ -552,12 +570,13 @@ Public Class Form1
     ''' label. Third_check_Tick compares that label with Label15.
     ''' </summary>
     Sub Get_3p_height()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -568,7 +587,6 @@ Public Class Form1
 
             Ereket(0) = 4883644 + TextBox2.Text
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToSingle(bytehp, 0)
 
@@ -577,6 +595,8 @@ Public Class Form1
         Catch ex As Exception
 
 
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
 
@@ -586,12 +606,13 @@ Public Class Form1
     ''' integer in the hidden Value_3p label.
     ''' </summary>
     Sub Get_3p_value()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -604,7 +625,6 @@ Public Class Form1
             ' Only 2 bytes are copied, so the upper bytes of the buffer stay at their initial
             ' zero, and ToInt32 yields a value from 0 to 65535.
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 2, 0)
-            Call CloseHandle(handle)
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToInt32(bytehp, 0)
 
@@ -612,6 +632,8 @@ Public Class Form1
 
         Catch ex As Exception
 
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
 
@@ -621,12 +643,13 @@ Public Class Form1
     ''' hundredths.
     ''' </summary>
     Sub Get_FoV_1p()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -640,7 +663,6 @@ Public Class Form1
             Ereket(0) = CInt(mycrapper_here_1p_pointer.Text)
 
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToSingle(bytehp, 0)
@@ -651,6 +673,8 @@ Public Class Form1
 
         Catch ex As Exception
 
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
 
@@ -659,12 +683,13 @@ Public Class Form1
     ''' comparison with Label7's hundredths.
     ''' </summary>
     Sub Get_FoV_3p()
+        Dim handle As IntPtr
         Try
             Dim procs As Process() = Process.GetProcessesByName("halo2")
             If procs.Length = 0 Then
                 Exit Sub
             End If
-            Dim handle As IntPtr = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
+            handle = OpenProcess(PROCESS_ALL_ACCESS, 0, procs(0).Id)
             If handle = IntPtr.Zero Then
                 Exit Sub
             End If
@@ -678,7 +703,6 @@ Public Class Form1
             Ereket(0) = 4274048 + TextBox2.Text
 
             Call ReadProcessMemory(handle, Ereket(0), longReka(0), 4, 0)
-            Call CloseHandle(handle)
 
             bytehp = BitConverter.GetBytes(longReka(0))
             Reka(0) = BitConverter.ToSingle(bytehp, 0)
@@ -687,6 +711,8 @@ Public Class Form1
 
         Catch ex As Exception
 
+        Finally
+            If handle <> IntPtr.Zero Then Call CloseHandle(handle)
         End Try
     End Sub
 
